@@ -1,0 +1,2 @@
+Public Class clsInternetData
+End Class

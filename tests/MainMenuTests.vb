@@ -1,0 +1,48 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class MainMenuTests
+    Private Shared Function Field(form As Form, name As String) As Control
+        Return form.Controls(name)
+    End Function
+
+    <Fact>
+    Public Sub StartOpensTheSetupWindow()
+        Dim opened As Form = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   opened = Application.OpenForms(0)
+                                   opened.Close()
+                               End Sub
+        timer.Start()
+        GetType(MainMenu).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+        Assert.IsType(Of MainMenu)(opened)
+    End Sub
+
+    <Fact>
+    Public Sub LoadShowsTheSavedCalls()
+        Dim registry As New clsRegistry
+        registry.SetRegistryStartup("Primary Call", "K1ABC")
+        registry.SetRegistryStartup("Secondary Call", "W2XYZ")
+        Using form As New MainMenu
+            form.Show()
+            Assert.Equal("K1ABC", Field(form, "textBoxMyCall").Text)
+            Assert.Equal("W2XYZ", Field(form, "textBoxTeamCall").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CallsAreUpperCased()
+        Using form As New MainMenu
+            form.Show()
+            Dim myCall = Field(form, "textBoxMyCall"), teamCall = Field(form, "textBoxTeamCall")
+            myCall.Text = "n0c"
+            Assert.Equal("N0C", myCall.Text)
+            teamCall.Focus()
+            teamCall.Text = "kd5x"
+            Assert.Equal("kd5x", teamCall.Text)
+            myCall.Focus()
+            Assert.Equal("KD5X", teamCall.Text)
+        End Using
+    End Sub
+End Class
