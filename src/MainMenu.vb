@@ -1,7 +1,7 @@
 Public Class MainMenu
 
-    Private _logger1Folder As String = "C:\Logger Data\"
-    Private _Logger2Folder As String = "C:\RoadRunner Logger Data\"
+    Private _logger1Folder As String = "C:\Logger Data\".Replace("\"c, IO.Path.DirectorySeparatorChar)
+    Private _Logger2Folder As String = "C:\RoadRunner Logger Data\".Replace("\"c, IO.Path.DirectorySeparatorChar)
     Private _oldlogger2Folder As String = "C:\RRLogger Data = Testing\"
     Public _url As String = "http://www.clubsite.example/Logger2Data/"
     Private _registry As New clsRegistry
@@ -131,7 +131,7 @@ Public Class MainMenu
                                 If IO.File.Exists(_Logger2Folder & newFileName) Then IO.File.Delete(_Logger2Folder & newFileName)
                                 My.Computer.FileSystem.RenameFile(targetFileName, newFileName)
                                 Application.DoEvents()
-                                Shell(_Logger2Folder & newFileName, AppWinStyle.NormalFocus)
+                                Shell("""" & IO.Path.GetFullPath(_Logger2Folder & newFileName) & """", AppWinStyle.NormalFocus)
                                 Application.Exit()
                             End If
                         End If
