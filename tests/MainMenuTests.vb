@@ -8,14 +8,20 @@ Public Class MainMenuTests
     <Fact>
     Public Sub StartOpensTheSetupWindow()
         Dim opened As Form = Nothing
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   timer.Stop()
-                                   opened = Application.OpenForms(0)
-                                   opened.Close()
-                               End Sub
-        timer.Start()
-        GetType(MainMenu).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+        ' a thread of its own, as a new process has: Application.Exit in an earlier test ends this thread's loops
+        Dim program As New Threading.Thread(Sub()
+                                                Dim timer As New Timer With {.Interval = 200}
+                                                AddHandler timer.Tick, Sub()
+                                                                           timer.Stop()
+                                                                           opened = Application.OpenForms(0)
+                                                                           opened.Close()
+                                                                       End Sub
+                                                timer.Start()
+                                                GetType(MainMenu).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+                                            End Sub)
+        program.SetApartmentState(Threading.ApartmentState.STA)
+        program.Start()
+        Assert.True(program.Join(10000))
         Assert.IsType(Of MainMenu)(opened)
     End Sub
 
