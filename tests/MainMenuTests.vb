@@ -1,10 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class MainMenuTests
-    Private Shared Function Field(form As Form, name As String) As Control
-        Return form.Controls(name)
-    End Function
-
     <Fact>
     Public Sub StartOpensTheSetupWindow()
         Dim opened As Form = Nothing
@@ -32,8 +28,8 @@ Public Class MainMenuTests
         registry.SetRegistryStartup("Secondary Call", "W2XYZ")
         Using form As New MainMenu
             form.Show()
-            Assert.Equal("K1ABC", Field(form, "textBoxMyCall").Text)
-            Assert.Equal("W2XYZ", Field(form, "textBoxTeamCall").Text)
+            Assert.Equal("K1ABC", form.Controls("textBoxMyCall").Text)
+            Assert.Equal("W2XYZ", form.Controls("textBoxTeamCall").Text)
         End Using
     End Sub
 
@@ -41,7 +37,7 @@ Public Class MainMenuTests
     Public Sub CallsAreUpperCased()
         Using form As New MainMenu
             form.Show()
-            Dim myCall = Field(form, "textBoxMyCall"), teamCall = Field(form, "textBoxTeamCall")
+            Dim myCall = form.Controls("textBoxMyCall"), teamCall = form.Controls("textBoxTeamCall")
             myCall.Text = "n0c"
             Assert.Equal("N0C", myCall.Text)
             teamCall.Focus()
