@@ -3,7 +3,7 @@ Public Class MainMenu
     Private _logger1Folder As String = "C:\Logger Data\".Replace("\"c, IO.Path.DirectorySeparatorChar)
     Private _Logger2Folder As String = "C:\RoadRunner Logger Data\".Replace("\"c, IO.Path.DirectorySeparatorChar)
     Private _oldlogger2Folder As String = "C:\RRLogger Data = Testing\"
-    Public _url As String = "http://www.clubsite.example/Logger2Data/"
+    Public _url As String = "https://www.clubsite.example/Logger2Data/"
     Private _registry As New clsRegistry
     Private _internetData As New clsInternetData
     Friend _rootFolder As String = _Logger2Folder

@@ -69,6 +69,30 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub TheClubSiteIsReachedOverTls()
+        ' a proxy on the way to the site's own address sees a CONNECT, not the file asked for
+        Dim proxy As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        proxy.Start()
+        Dim firstLine = Threading.Tasks.Task.Run(Function()
+                                                     Using client = proxy.AcceptTcpClient()
+                                                         Return New IO.StreamReader(client.GetStream()).ReadLine()
+                                                     End Using
+                                                 End Function)
+        Dim defaultProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", CType(proxy.LocalEndpoint, Net.IPEndPoint).Port)
+        Try
+            Using form = NewForm("N4XYZ", "", False)
+                form._url = New MainMenu()._url
+                Assert.Equal(1, ClickSetup(form))
+            End Using
+        Finally
+            Net.WebRequest.DefaultWebProxy = defaultProxy
+            proxy.Stop()
+        End Try
+        Assert.StartsWith("CONNECT www.clubsite.example:443 ", firstLine.Result)
+    End Sub
+
+    <Fact>
     Public Sub UpgradeCopiesTheLogger1Databases()
         IO.Directory.CreateDirectory("C:/Logger Data")
         IO.File.WriteAllText("C:/Logger Data/County Hunters - Common.mdb", "common")
