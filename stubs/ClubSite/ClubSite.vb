@@ -12,6 +12,7 @@ Public Module ClubSite
 
     Public Sub Serve(listener As Net.Sockets.TcpListener)
         Dim folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Logger2Data")
+        Dim certificate As New Security.Cryptography.X509Certificates.X509Certificate2(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "clubsite.pfx"), "")
         Do
             Using client = listener.AcceptTcpClient()
                 Dim stream As IO.Stream = client.GetStream()
@@ -20,7 +21,7 @@ Public Module ClubSite
                     Dim established() As Byte = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 Connection established" & vbCrLf & vbCrLf)
                     stream.Write(established, 0, established.Length)
                     Dim tls As New Net.Security.SslStream(stream)
-                    tls.AuthenticateAsServer(New Security.Cryptography.X509Certificates.X509Certificate2(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "clubsite.pfx"), ""))
+                    tls.AuthenticateAsServer(certificate)
                     stream = tls
                     request = ReadRequest(stream)
                 End If
