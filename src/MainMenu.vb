@@ -125,15 +125,13 @@ Public Class MainMenu
                         myData = "UpdateRoadRunnerLogger.x"
                         myStatus = DownloadInternetFile(myData)
                         If myStatus Then
-                            If myStatus Then
-                                targetFileName = _Logger2Folder & myData
-                                newFileName = myData.Replace("x", "exe")
-                                If IO.File.Exists(_Logger2Folder & newFileName) Then IO.File.Delete(_Logger2Folder & newFileName)
-                                My.Computer.FileSystem.RenameFile(targetFileName, newFileName)
-                                Application.DoEvents()
-                                Shell("""" & IO.Path.GetFullPath(_Logger2Folder & newFileName) & """", AppWinStyle.NormalFocus)
-                                Application.Exit()
-                            End If
+                            targetFileName = _Logger2Folder & myData
+                            newFileName = myData.Replace("x", "exe")
+                            If IO.File.Exists(_Logger2Folder & newFileName) Then IO.File.Delete(_Logger2Folder & newFileName)
+                            My.Computer.FileSystem.RenameFile(targetFileName, newFileName)
+                            Application.DoEvents()
+                            Shell("""" & IO.Path.GetFullPath(_Logger2Folder & newFileName) & """", AppWinStyle.NormalFocus)
+                            Application.Exit()
                         End If
                     End If
                 End If
