@@ -164,8 +164,7 @@ Public Class MainMenu
     Private Function copyLogFile(callsign As String) As Boolean
         Dim sourceFile As String = "County Hunter - " & callsign & ".mdb"
         Dim destinationFile As String = "PELTALIN County Hunter - " & callsign & ".mdb"
-        Dim mystatus As Boolean = copyFile(sourceFile, destinationFile)
-        Return mystatus
+        Return copyFile(sourceFile, destinationFile)
     End Function
     Private Function copyFile(sourceName As String, destinationName As String) As Boolean
         Dim myResult As Boolean = False
